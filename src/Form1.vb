@@ -41,6 +41,85 @@ Public Class Form1
         Refreh_Contentes()
     End Sub
 
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Label2.Text = ""
+        ShowButtons()
+    End Sub
+
+    Private Sub Refreh_Contentes()
+        ListView1.Items.Clear()
+        For Each entry As ZipEntryInfo In OpenZip().Entries()
+            ListView1.Items.Add(New ListViewItem(New String() {entry.Name, entry.Size, entry.CompressedSize}))
+        Next
+        Label2.Text = ListView1.Items.Count & " file(s) in " & edZipFileName.Text
+    End Sub
+
+    Private Sub btnCreate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If edZipFileName.Text = "" Then
+            MsgBox("Type the name of the ZIP file to create.")
+            Exit Sub
+        End If
+        OpenZip().Create()
+        DebugMessage("Created " & edZipFileName.Text)
+        ShowButtons()
+        Refreh_Contentes()
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim openFileDialog1 As New OpenFileDialog
+
+        openFileDialog1.Multiselect = True
+        If openFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then AddFiles(openFileDialog1.FileNames)
+    End Sub
+
+    Public Sub AddFiles(ByVal FileNames() As String)
+        Dim zip As ZipArchiver = OpenZip()
+        For Each FileName As String In FileNames
+            zip.AddFile(FileName)
+            DebugMessage("Added " & FileName & " to " & edZipFileName.Text)
+        Next
+        Refreh_Contentes()
+    End Sub
+
+    Private Sub btnDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If NothingSelected("delete") Then Exit Sub
+        Dim zip As ZipArchiver = OpenZip()
+        For Each item As ListViewItem In ListView1.SelectedItems
+            zip.Delete(item.Text)
+            DebugMessage("Deleted " & item.Text & " from " & edZipFileName.Text)
+        Next
+        Refreh_Contentes()
+    End Sub
+
+    Private Sub btnExtract_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If NothingSelected("extract") Then Exit Sub
+        Dim folderBrowserDialog1 As New FolderBrowserDialog
+
+        If folderBrowserDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then ExtractFiles(folderBrowserDialog1.SelectedPath)
+    End Sub
+
+    Public Sub ExtractFiles(ByVal Folder As String)
+        Dim zip As ZipArchiver = OpenZip()
+        For Each item As ListViewItem In ListView1.SelectedItems
+            zip.Extract(item.Text, Folder)
+            DebugMessage("Extracted " & item.Text & " from " & edZipFileName.Text & " to " & Folder)
+        Next
+    End Sub
+
+    Private Function NothingSelected(ByVal Action As String) As Boolean
+        If ListView1.SelectedItems.Count = 0 Then MsgBox("Select the files to " & Action & ".")
+        Return ListView1.SelectedItems.Count = 0
+    End Function
+
+    Private Function OpenZip() As ZipArchiver
+        OpenZip = New ZipArchiver
+        OpenZip.ZipFileName = edZipFileName.Text
+    End Function
+
+    Private Sub DebugMessage(ByVal Text As String)
+        If cbDebug.Checked Then MsgBox(Text, MsgBoxStyle.Information, "Debug Messages")
+    End Sub
+
     Private Sub ShowButtons()
         Dim bEnabled As Boolean = False
         If FileExists(edZipFileName.Text) Then bEnabled = True
