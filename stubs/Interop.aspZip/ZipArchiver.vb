@@ -28,8 +28,10 @@ Public Class ZipArchiver
     End Sub
 
     Public Sub Extract(ByVal EntryName As String, ByVal Folder As String)
+        Dim target As String = Path.Combine(Folder, EntryName)
+        Directory.CreateDirectory(Path.GetDirectoryName(target))
         Using archive As ZipArchive = ZipFile.OpenRead(ZipFileName)
-            archive.GetEntry(EntryName).ExtractToFile(Path.Combine(Folder, EntryName), True)
+            archive.GetEntry(EntryName).ExtractToFile(target, True)
         End Using
     End Sub
 End Class
