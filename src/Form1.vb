@@ -33,12 +33,12 @@ Public Class Form1
         If openFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             edZipFileName.Text = openFileDialog1.FileName
             ShowButtons()
-            Refreh_Contentes()
+            Refresh_Contents()
         End If
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
-        Refreh_Contentes()
+        Refresh_Contents()
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -46,7 +46,7 @@ Public Class Form1
         ShowButtons()
     End Sub
 
-    Private Sub Refreh_Contentes()
+    Private Sub Refresh_Contents()
         ListView1.Items.Clear()
         For Each entry As ZipEntryInfo In OpenZip().Entries()
             ListView1.Items.Add(New ListViewItem(New String() {entry.Name, entry.Size, entry.CompressedSize}))
@@ -62,7 +62,7 @@ Public Class Form1
         OpenZip().Create()
         DebugMessage("Created " & edZipFileName.Text)
         ShowButtons()
-        Refreh_Contentes()
+        Refresh_Contents()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -78,7 +78,7 @@ Public Class Form1
             zip.AddFile(FileName)
             DebugMessage("Added " & FileName & " to " & edZipFileName.Text)
         Next
-        Refreh_Contentes()
+        Refresh_Contents()
     End Sub
 
     Private Sub btnDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -88,7 +88,7 @@ Public Class Form1
             zip.Delete(item.Text)
             DebugMessage("Deleted " & item.Text & " from " & edZipFileName.Text)
         Next
-        Refreh_Contentes()
+        Refresh_Contents()
     End Sub
 
     Private Sub btnExtract_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
