@@ -17,13 +17,13 @@ Public Class Form1
         ' Wired by hand; adding a Handles clause to these too would run each handler twice per
         ' click.
         AddHandler Me.Load, AddressOf Form1_Load
-        AddHandler btnAdd.Click, AddressOf Button1_Click
+        AddHandler btnAdd.Click, AddressOf btnAdd_Click
         AddHandler btnExtract.Click, AddressOf btnExtract_Click
         AddHandler btnDel.Click, AddressOf btnDel_Click
         AddHandler btnCreate.Click, AddressOf btnCreate_Click
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind.Click
+    Private Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind.Click
         Dim openFileDialog1 As New OpenFileDialog
 
         openFileDialog1.InitialDirectory = "c:\"
@@ -37,7 +37,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
+    Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         Refresh_Contents()
     End Sub
 
@@ -65,7 +65,7 @@ Public Class Form1
         Refresh_Contents()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim openFileDialog1 As New OpenFileDialog
 
         openFileDialog1.Multiselect = True
